@@ -45,6 +45,8 @@ Namespace AxXpdfViewer
         Private m_strPageText() As String = New String() {}
         Private m_iPageRotation() As Integer = New Integer() {}
         Private m_iOutlinePage() As Integer = New Integer() {}
+        Private m_strOutlineTitle() As String = New String() {}
+        Private m_iOutlineLevel() As Integer = New Integer() {}
         Private m_iRotate As Integer
         Private m_iScrollX As Integer
         Private m_iScrollY As Integer
@@ -84,13 +86,19 @@ Namespace AxXpdfViewer
                 Next
                 Dim objOutline As Outline.Bookmarks = Nothing
                 Dim lstPages As New List(Of Integer)
+                Dim lstTitles As New List(Of String)
+                Dim lstLevels As New List(Of Integer)
                 If objDoc.TryGetBookmarks(objOutline) Then
                     For Each objNode As Outline.BookmarkNode In objOutline.GetNodes()
                         Dim objDocNode As Outline.DocumentBookmarkNode = TryCast(objNode, Outline.DocumentBookmarkNode)
                         lstPages.Add(If(objDocNode Is Nothing, 1, objDocNode.PageNumber))
+                        lstTitles.Add(objNode.Title)
+                        lstLevels.Add(objNode.Level)
                     Next
                 End If
                 m_iOutlinePage = lstPages.ToArray()
+                m_strOutlineTitle = lstTitles.ToArray()
+                m_iOutlineLevel = lstLevels.ToArray()
             End Using
             m_strFile = strFile
             m_iScrollX = 0
@@ -144,6 +152,28 @@ Namespace AxXpdfViewer
         Public Sub gotoOutlineTarget(ByVal iItem As Integer)
             currentPage = m_iOutlinePage(iItem)
         End Sub
+
+        ''' <summary>
+        ''' The outline, flattened in document order: item i has a title, a level (0 at the top)
+        ''' and the page it points to.
+        ''' </summary>
+        Public ReadOnly Property numOutlineItems As Integer
+            Get
+                Return m_iOutlinePage.Length
+            End Get
+        End Property
+
+        Public Function getOutlineTitle(ByVal iItem As Integer) As String
+            Return m_strOutlineTitle(iItem)
+        End Function
+
+        Public Function getOutlineLevel(ByVal iItem As Integer) As Integer
+            Return m_iOutlineLevel(iItem)
+        End Function
+
+        Public Function getOutlinePage(ByVal iItem As Integer) As Integer
+            Return m_iOutlinePage(iItem)
+        End Function
 
         Public Function getPageRotation(ByVal iPage As Integer) As Integer
             Return m_iPageRotation(iPage - 1)

@@ -665,7 +665,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim blnSelected As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
             Dim rText As Rectangle = e.CellBounds
             rText.Inflate(-2, -1)
-            e.PaintBackground(e.ClipBounds, blnSelected)
+            ' Mono's PaintBackground ignores the selection, so the background is filled here.
+            Using objBrush As New SolidBrush(If(blnSelected, e.CellStyle.SelectionBackColor, e.CellStyle.BackColor))
+                e.Graphics.FillRectangle(objBrush, e.CellBounds)
+            End Using
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
             TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, rText, If(blnSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             e.Handled = True
         End Sub

@@ -57,6 +57,8 @@ Namespace Infragistics.Win.UltraWinTree
             Set(ByVal value As Boolean)
                 If TreeView Is Nothing Then Exit Property
                 If value Then
+                    ' The TreeView raises AfterSelect only once it has a window, as the vendor's tree always does.
+                    If Not TreeView.IsHandleCreated Then TreeView.Handle.ToString()
                     TreeView.SelectedNode = Me
                 ElseIf TreeView.SelectedNode Is Me Then
                     TreeView.SelectedNode = Nothing
@@ -153,6 +155,14 @@ Namespace Infragistics.Win.UltraWinTree
                 m_Tree.Indent = value
             End Set
         End Property
+
+        Public Sub ExpandAll()
+            m_Tree.ExpandAll()
+        End Sub
+
+        Public Sub CollapseAll()
+            m_Tree.CollapseAll()
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             m_Tree.BeginUpdate()

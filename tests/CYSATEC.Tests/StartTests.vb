@@ -86,43 +86,4 @@ Public Class StartTests
         Assert.True(frm.IsDisposed)
     End Sub
 
-#Region "Helpers"
-
-    ''' <summary>
-    ''' Acts on the next modal window as a user would, once it is open.
-    ''' </summary>
-    Private Shared Sub AnswerNextDialog(ByVal actAnswer As Action(Of Form))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each dlg As Form In Application.OpenForms
-                                     If dlg.Modal AndAlso dlg.Visible Then
-                                         tmr.Stop()
-                                         actAnswer(dlg)
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
-
-    Private Shared Function FindControl(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strName As String = "") As T
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is T AndAlso (strName = "" OrElse ctl.Name = strName) Then Return CType(ctl, T)
-            Dim ctlFound As T = FindControl(Of T)(ctl, strName)
-            If ctlFound IsNot Nothing Then Return ctlFound
-        Next
-        Return Nothing
-    End Function
-
-    Private Shared Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso ctl.Text.Replace("&", "") = strText Then Return CType(ctl, Button)
-            Dim btnFound As Button = FindButton(ctl, strText)
-            If btnFound IsNot Nothing Then Return btnFound
-        Next
-        Return Nothing
-    End Function
-
-#End Region
-
 End Class

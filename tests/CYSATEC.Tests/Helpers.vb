@@ -1,0 +1,72 @@
+Imports CYSATEC
+Imports System.Reflection
+
+''' <summary>
+''' What the tests do as a user would: answer a modal window, find a control, raise a control's
+''' event, and open the book as the start does up to the licence check, then as frmMain_Load goes
+''' on behind it.
+''' </summary>
+Friend Module Helpers
+
+    ''' <summary>
+    ''' Acts on the next modal window as a user would, once it is open.
+    ''' </summary>
+    Friend Sub AnswerNextDialog(ByVal actAnswer As Action(Of Form))
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each dlg As Form In Application.OpenForms
+                                     If dlg.Modal AndAlso dlg.Visible Then
+                                         tmr.Stop()
+                                         actAnswer(dlg)
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+    End Sub
+
+    Friend Function FindControl(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strName As String = "") As T
+        For Each ctl As Control In ctlParent.Controls
+            If TypeOf ctl Is T AndAlso (strName = "" OrElse ctl.Name = strName) Then Return CType(ctl, T)
+            Dim ctlFound As T = FindControl(Of T)(ctl, strName)
+            If ctlFound IsNot Nothing Then Return ctlFound
+        Next
+        Return Nothing
+    End Function
+
+    Friend Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
+        For Each ctl As Control In ctlParent.Controls
+            If TypeOf ctl Is Button AndAlso ctl.Text.Replace("&", "") = strText Then Return CType(ctl, Button)
+            Dim btnFound As Button = FindButton(ctl, strText)
+            If btnFound IsNot Nothing Then Return btnFound
+        Next
+        Return Nothing
+    End Function
+
+
+    ''' <summary>
+    ''' Raises a control's event through its On... method, as the control does on user input.
+    ''' </summary>
+    Friend Sub Raise(ByVal ctl As Control, ByVal strOnMethod As String, ByVal e As EventArgs)
+        ctl.GetType.GetMethod(strOnMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType}, Nothing).Invoke(ctl, New Object() {e})
+    End Sub
+
+    Friend Sub PressEnter(ByVal txt As TextBox, ByVal strText As String)
+        txt.Text = strText
+        Raise(txt, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>
+    ''' The start's frmMain and clsLogic, with the steps frmMain_Load takes after the licence check
+    ''' that load the book (the check itself is never passed).
+    ''' </summary>
+    Friend Function OpenBook(ByRef objLogic As clsLogic) As frmMain
+        Dim frm As frmMain = modMain.StartProgram()
+
+        objLogic = CType(GetType(frmMain).GetField("m_objLogicClass", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), clsLogic)
+        objLogic.GetSearchPrefs(frm)
+        objLogic.LoadPDFs()
+        Return frm
+    End Function
+
+End Module
