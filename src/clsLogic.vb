@@ -223,18 +223,21 @@ Public Class clsLogic
     Friend Function RomanToArabic(ByVal strRoman As String) As Integer
         Const ROMAN_DIGITS As String = "IVXLCDM"
         Dim iValues() As Integer = {1, 5, 10, 50, 100, 500, 1000}
-        Dim iCtr, iValue, iNext, iTotal As Integer
+        Dim iDigits(strRoman.Length - 1) As Integer
+        Dim iCtr, iIndex, iTotal As Integer
 
-        strRoman = strRoman.ToUpper
         For iCtr = 0 To strRoman.Length - 1
-            If ROMAN_DIGITS.IndexOf(strRoman.Chars(iCtr)) < 0 Then Return 0
-            iValue = iValues(ROMAN_DIGITS.IndexOf(strRoman.Chars(iCtr)))
-            iNext = 0
-            If iCtr < strRoman.Length - 1 AndAlso ROMAN_DIGITS.IndexOf(strRoman.Chars(iCtr + 1)) >= 0 Then
-                iNext = iValues(ROMAN_DIGITS.IndexOf(strRoman.Chars(iCtr + 1)))
-            End If
+            iIndex = ROMAN_DIGITS.IndexOf(Char.ToUpper(strRoman.Chars(iCtr)))
+            If iIndex < 0 Then Return 0
+            iDigits(iCtr) = iValues(iIndex)
+        Next
+        For iCtr = 0 To iDigits.Length - 1
             ' A smaller digit before a larger one is taken away, as the I in IV.
-            If iValue < iNext Then iTotal -= iValue Else iTotal += iValue
+            If iCtr < iDigits.Length - 1 AndAlso iDigits(iCtr) < iDigits(iCtr + 1) Then
+                iTotal -= iDigits(iCtr)
+            Else
+                iTotal += iDigits(iCtr)
+            End If
         Next
         Return iTotal
     End Function
