@@ -25,6 +25,12 @@ Public Class clsLogic
     Private m_lstHistory As New List(Of Integer)
     Private m_iHistoryPos As Integer = -1
     Private m_boolSearchCancelled As Boolean
+    ' The zoom steps of Zoom In and Zoom Out, the zoom commands' percentages.
+    Private ReadOnly ZOOM_STEPS() As Integer = {25, 50, 100, 150, 200, 400, 800}
+    ' The rectangle last selected (points on page m_iRectPage) and its viewer; Nothing when none.
+    Private m_axRectViewer As AxXpdfViewer.AxXpdfViewer
+    Private m_iRectPage As Integer
+    Private m_dblRectX1, m_dblRectY1, m_dblRectX2, m_dblRectY2 As Double
 
 #End Region
 
@@ -302,48 +308,165 @@ Public Class clsLogic
 
 #Region "Viewer tools (issue: Viewer tools)"
 
+    ''' <summary>
+    ''' Sets the zoom of the current tab's viewer: a percentage, -1 to fit the page, -2 to fit its width.
+    ''' </summary>
     Friend Sub SetDocZoom(ByVal iZoom As Integer)
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        If axViewer Is Nothing Then Exit Sub
+        axViewer.zoom = iZoom
     End Sub
 
+    ''' <summary>
+    ''' The next zoom step above the one shown (also from a fit mode); 800 % stays.
+    ''' </summary>
     Friend Sub ZoomIn()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        If axViewer Is Nothing Then Exit Sub
+        For Each iStep As Integer In ZOOM_STEPS
+            If iStep > Math.Round(axViewer.zoomPercent) Then
+                axViewer.zoom = iStep
+                Exit Sub
+            End If
+        Next
     End Sub
 
+    ''' <summary>
+    ''' The next zoom step below the one shown; 25 % stays.
+    ''' </summary>
     Friend Sub ZoomOut()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        If axViewer Is Nothing Then Exit Sub
+        For Each iStep As Integer In ZOOM_STEPS.Reverse()
+            If iStep < Math.Round(axViewer.zoomPercent) Then
+                axViewer.zoom = iStep
+                Exit Sub
+            End If
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Zooms so that the selected rectangle fills the viewer (within 25-800 %), its corner at the
+    ''' top left.
+    ''' </summary>
     Friend Sub ZoomToRect()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+        Dim iZoom As Integer
+
+        If axViewer Is Nothing Then Exit Sub
+        If Not IsRectangleSelected(axViewer) Then Exit Sub
+        iZoom = CInt(Math.Min(axViewer.Width / (m_dblRectX2 - m_dblRectX1), axViewer.Height / (m_dblRectY2 - m_dblRectY1)) * 100)
+        axViewer.zoom = Math.Max(ZOOM_STEPS(0), Math.Min(ZOOM_STEPS(ZOOM_STEPS.Length - 1), iZoom))
+        axViewer.currentPage = m_iRectPage
+        axViewer.scrollBy(CInt(m_dblRectX1 * axViewer.zoom / 100), -CInt(m_dblRectY1 * axViewer.zoom / 100))
     End Sub
 
+    ''' <summary>
+    ''' Keeps the rectangle the viewer has just selected, and its page.
+    ''' </summary>
     Friend Sub SetRectangleCoords()
-        ' Filled by the issue "Viewer tools".
+        m_axRectViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+        m_iRectPage = m_axRectViewer.currentPage
+        m_dblRectX1 = m_axRectViewer.selectX1
+        m_dblRectY1 = m_axRectViewer.selectY1
+        m_dblRectX2 = m_axRectViewer.selectX2
+        m_dblRectY2 = m_axRectViewer.selectY2
     End Sub
 
     Friend Sub ClearRectangleCoords()
-        ' Filled by the issue "Viewer tools".
+        If m_axRectViewer Is Nothing Then Exit Sub
+        m_axRectViewer.clearSelection()
+        m_axRectViewer = Nothing
     End Sub
 
+    ''' <summary>
+    ''' Ends rectangle mode: the viewer sends its mouse events again (as frmMain_Load set them) and
+    ''' the Select Area command is unchecked.
+    ''' </summary>
     Friend Sub ClearSelectedRect()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        m_frmMain.SelectRectMode = False
+        If Not axViewer Is Nothing Then
+            axViewer.enableMouseEvents = True
+            axViewer.enableMouseMoveEvents = True
+            axViewer.enableMouseBtnEvents = &H7FFF
+        End If
+        m_frmMain.c1CmdSelectArea.Checked = False
+        m_frmMain.c1CmdSelectArea.Image = m_frmMain.imlSelectMode.Images(0)
+        ClearRectangleCoords()
     End Sub
 
+    ''' <summary>
+    ''' Puts the selected area, as it is shown, on the clipboard as a picture.
+    ''' </summary>
     Friend Sub CopyRect()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        If axViewer Is Nothing Then Exit Sub
+        If Not IsRectangleSelected(axViewer) Then Exit Sub
+        Clipboard.SetImage(axViewer.getAreaImage(m_iRectPage, m_dblRectX1, m_dblRectY1, m_dblRectX2, m_dblRectY2))
     End Sub
 
+    ''' <summary>
+    ''' Puts the text in the selected area on the clipboard.
+    ''' </summary>
     Friend Sub ExtractText()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+        Dim strText As String
+
+        If axViewer Is Nothing Then Exit Sub
+        If Not IsRectangleSelected(axViewer) Then Exit Sub
+        strText = axViewer.extractText(m_iRectPage, m_dblRectX1, m_dblRectY1, m_dblRectX2, m_dblRectY2)
+        If strText = "" Then
+            MsgBox("There is no text in the selected area.", MsgBoxStyle.Information, "Copy Text")
+        Else
+            Clipboard.SetText(strText)
+        End If
     End Sub
 
+    ' A rectangle must have been selected on this viewer; the user is told how otherwise.
+    Private Function IsRectangleSelected(ByVal axViewer As AxXpdfViewer.AxXpdfViewer) As Boolean
+        If axViewer Is m_axRectViewer Then Return True
+        MsgBox("Please select an area first: click Select Area and drag a rectangle on the page.", MsgBoxStyle.Information, "No Area Selected")
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Finds the text of the find box from the current place in the document, forward or back; at
+    ''' the end (start) of the document it goes on from the other end.
+    ''' </summary>
     Friend Sub FindInPage(ByVal boolForward As Boolean)
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+        Dim strText As String = m_frmMain.txtFind.Text.Trim()
+
+        If axViewer Is Nothing Then Exit Sub
+        If strText = "" Then
+            MsgBox("Please type the text to find in the Find box.", MsgBoxStyle.Information, "Find")
+        ElseIf Not axViewer.findText(strText, Not boolForward, False) AndAlso Not axViewer.findText(strText, Not boolForward, True) Then
+            MsgBox("'" & strText & "' was not found in this document.", MsgBoxStyle.Information, "Find")
+        End If
     End Sub
 
+    ''' <summary>
+    ''' Asks for the printer and pages with PrintDialog1, then prints the current annex document.
+    ''' </summary>
     Friend Sub PrintDocument()
-        ' Filled by the issue "Viewer tools".
+        Dim axViewer As AxXpdfViewer.AxXpdfViewer = m_frmMain.GetViewer(m_frmMain.tabMain.SelectedTab)
+
+        If axViewer Is Nothing Then Exit Sub
+        With m_frmMain.PrintDialog1
+            .AllowSomePages = True
+            .PrinterSettings.MinimumPage = 1
+            .PrinterSettings.MaximumPage = axViewer.numPages
+            .PrinterSettings.FromPage = 1
+            .PrinterSettings.ToPage = axViewer.numPages
+            If .ShowDialog(m_frmMain) <> DialogResult.OK Then Exit Sub
+            axViewer.printDoc(.PrinterSettings)
+        End With
     End Sub
 
 #End Region

@@ -51,6 +51,13 @@ Friend Module Helpers
         ctl.GetType.GetMethod(strOnMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType}, Nothing).Invoke(ctl, New Object() {e})
     End Sub
 
+    ''' <summary>
+    ''' The text of a message box (Mono's message box draws it and keeps it in a private field).
+    ''' </summary>
+    Friend Function MessageText(ByVal dlg As Form) As String
+        Return CStr(dlg.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
+    End Function
+
     Friend Sub PressEnter(ByVal txt As TextBox, ByVal strText As String)
         txt.Text = strText
         Raise(txt, "OnKeyUp", New KeyEventArgs(Keys.Enter))
@@ -66,6 +73,12 @@ Friend Module Helpers
         objLogic = CType(GetType(frmMain).GetField("m_objLogicClass", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), clsLogic)
         objLogic.GetSearchPrefs(frm)
         objLogic.LoadPDFs()
+        For Each axViewer As AxXpdfViewer.AxXpdfViewer In {frm.AxXpdfViewerMain, frm.AxXpdfViewerAnnexA, frm.AxXpdfViewerAnnexB, frm.AxXPDFViewerAnnexC}
+            axViewer.enableMouseEvents = True
+            axViewer.enableMouseMoveEvents = True
+            axViewer.enableMouseBtnEvents = &H7FFF
+            axViewer.continuousMode = True
+        Next
         Return frm
     End Function
 
