@@ -50,6 +50,7 @@ Namespace AxXpdfViewer
         Private m_strOutlineTitle() As String = New String() {}
         Private m_iOutlineLevel() As Integer = New Integer() {}
         Private m_iRotate As Integer
+        Private m_boolContinuousMode As Boolean
         Private m_iScrollX As Integer
         Private m_iScrollY As Integer
         ' Per page: its size and its words with their boxes, in points from the top-left corner.
@@ -71,7 +72,6 @@ Namespace AxXpdfViewer
 
         Public Property ContainingControl As ContainerControl
         Public Property OcxState As AxHost.State
-        Public Property continuousMode As Boolean
         Public Property enableMouseEvents As Boolean
         Public Property enableMouseMoveEvents As Boolean
         Public Property enableMouseBtnEvents As Integer
@@ -211,6 +211,19 @@ Namespace AxXpdfViewer
         Public Function getPageRotation(ByVal iPage As Integer) As Integer
             Return m_iPageRotation(iPage - 1)
         End Function
+
+        ''' <summary>
+        ''' Continuous mode shows the pages one under the other; otherwise one page alone.
+        ''' </summary>
+        Public Property continuousMode As Boolean
+            Get
+                Return m_boolContinuousMode
+            End Get
+            Set(ByVal Value As Boolean)
+                m_boolContinuousMode = Value
+                Invalidate()
+            End Set
+        End Property
 
         Public Property rotate As Integer
             Get
