@@ -5,6 +5,7 @@ Imports Microsoft.Win32
 ''' preferences kept between starts.
 ''' </summary>
 Public Class clsLogic
+    Implements dtSearch.Engine.ISearchStatusHandler
 
 #Region "Variables"
 
@@ -14,6 +15,9 @@ Public Class clsLogic
     Private Const BOOK_FILE As String = "Bridge Procedures Guide.pdf"
     Private Const ANNEX_LIST As String = "\Annexes\Annexes.xml"
     Private Const HELP_FILE As String = "Help.htm"
+    ' The search index, a folder of the book data, and the book's front-matter pages.
+    Private Const SEARCH_INDEX As String = "\Index"
+    Private Const FRONT_MATTER_PAGES As Integer = 4
 
     Private m_frmMain As frmMain
     Private m_boolIsHistoryPageChange As Boolean
@@ -31,6 +35,10 @@ Public Class clsLogic
     Private m_axRectViewer As AxXpdfViewer.AxXpdfViewer
     Private m_iRectPage As Integer
     Private m_dblRectX1, m_dblRectY1, m_dblRectX2, m_dblRectY2 As Double
+    ' The hit words of each page found by the last search, the page shown, and highlighting.
+    Private m_dicHitWords As New Dictionary(Of Integer, String())
+    Private m_iHitPage As Integer
+    Private m_boolHighlightingOn As Boolean
 
 #End Region
 
@@ -78,20 +86,52 @@ Public Class clsLogic
 #Region "Book (issue: Open the book)"
 
     ''' <summary>
-    ''' Reads what is kept between starts from the registry; a value never saved keeps its default.
+    ''' Reads what is kept between starts from the registry; a value never saved keeps its default:
+    ''' the search tab as designed, with the first choice of each list.
     ''' </summary>
     Friend Sub GetSearchPrefs(ByVal objMainForm As frmMain)
         Using objKey As RegistryKey = Registry.CurrentUser.OpenSubKey(REG_KEY)
-            If objKey Is Nothing Then Exit Sub
-            m_boolIsTermsOfUseViewed = CBool(objKey.GetValue("TermsOfUseViewed", m_boolIsTermsOfUseViewed))
-            m_boolIsCopyToHDAsked = CBool(objKey.GetValue("CopyToHDAsked", m_boolIsCopyToHDAsked))
+            Dim fnGetValue = Function(strName As String, objDefault As Object) If(objKey Is Nothing, objDefault, objKey.GetValue(strName, objDefault))
+
+            m_boolIsTermsOfUseViewed = CBool(fnGetValue("TermsOfUseViewed", m_boolIsTermsOfUseViewed))
+            m_boolIsCopyToHDAsked = CBool(fnGetValue("CopyToHDAsked", m_boolIsCopyToHDAsked))
+            Select Case CStr(fnGetValue("SearchMode", ""))
+                Case "AnyWords" : objMainForm.optAnyWords.Checked = True
+                Case "Near" : objMainForm.optNear.Checked = True
+                Case "ExactPhrase" : objMainForm.optExactPhrase.Checked = True
+                Case "Expert" : objMainForm.optExpert.Checked = True
+            End Select
+            objMainForm.chkStemming.Checked = CBool(fnGetValue("Stemming", objMainForm.chkStemming.Checked))
+            objMainForm.chkSynonym.Checked = CBool(fnGetValue("Synonyms", objMainForm.chkSynonym.Checked))
+            objMainForm.chkPhonic.Checked = CBool(fnGetValue("Phonic", objMainForm.chkPhonic.Checked))
+            objMainForm.chkFuzzy.Checked = CBool(fnGetValue("Fuzzy", objMainForm.chkFuzzy.Checked))
+            For Each cbo As ComboBox In {objMainForm.cboProximity, objMainForm.cboFuzziness, objMainForm.cboWordsOfContext}
+                cbo.SelectedIndex = Math.Max(0, cbo.Items.IndexOf(CStr(fnGetValue(cbo.Name, ""))))
+            Next
+            objMainForm.picPDFHighlightColour.BackColor = Color.FromArgb(CInt(fnGetValue("PDFHighlightColour", objMainForm.picPDFHighlightColour.BackColor.ToArgb())))
+            objMainForm.picGridHighlightColour.BackColor = Color.FromArgb(CInt(fnGetValue("GridHighlightColour", objMainForm.picGridHighlightColour.BackColor.ToArgb())))
+            m_boolHighlightingOn = CBool(fnGetValue("HighlightingOn", m_boolHighlightingOn))
         End Using
+        ShowHighlightingState()
     End Sub
 
     Friend Sub SaveSearchPrefs(ByVal objMainForm As frmMain)
         Using objKey As RegistryKey = Registry.CurrentUser.CreateSubKey(REG_KEY)
             objKey.SetValue("TermsOfUseViewed", CInt(m_boolIsTermsOfUseViewed))
             objKey.SetValue("CopyToHDAsked", CInt(m_boolIsCopyToHDAsked))
+            For Each opt As RadioButton In {objMainForm.optAnyWords, objMainForm.optNear, objMainForm.optExactPhrase, objMainForm.optExpert}
+                If opt.Checked Then objKey.SetValue("SearchMode", opt.Name.Substring(3))
+            Next
+            objKey.SetValue("Stemming", CInt(objMainForm.chkStemming.Checked))
+            objKey.SetValue("Synonyms", CInt(objMainForm.chkSynonym.Checked))
+            objKey.SetValue("Phonic", CInt(objMainForm.chkPhonic.Checked))
+            objKey.SetValue("Fuzzy", CInt(objMainForm.chkFuzzy.Checked))
+            For Each cbo As ComboBox In {objMainForm.cboProximity, objMainForm.cboFuzziness, objMainForm.cboWordsOfContext}
+                objKey.SetValue(cbo.Name, cbo.Text)
+            Next
+            objKey.SetValue("PDFHighlightColour", objMainForm.picPDFHighlightColour.BackColor.ToArgb())
+            objKey.SetValue("GridHighlightColour", objMainForm.picGridHighlightColour.BackColor.ToArgb())
+            objKey.SetValue("HighlightingOn", CInt(m_boolHighlightingOn))
         End Using
     End Sub
 
@@ -473,9 +513,113 @@ Public Class clsLogic
 
 #Region "Search (issue: Full-text search)"
 
+    ''' <summary>
+    ''' Searches the book for the term of the search tab as its mode and options ask, with the Search
+    ''' button as a Cancel button meanwhile, and lists the pages found with the words around the hits.
+    ''' </summary>
     Friend Sub GetSearchResults()
-        ' Filled by the issue "Full-text search".
+        Dim objJob As New dtSearch.Engine.SearchJob
+        Dim dtHits As New DataTable("Hits")
+        Dim strTerm As String = m_frmMain.txtSearchTerm.Text.Trim()
+        Dim objItem As dtSearch.Engine.SearchResultsItem
+        Dim iCtr As Integer
+
+        m_boolCancelSearch = False
+        If strTerm = "" Then
+            m_frmMain.lblSearchStatus.Text = "Please type the word or words to search for."
+            Exit Sub
+        End If
+        objJob.Request = GetSearchRequest(strTerm)
+        objJob.IndexesToSearch.Add(gPath & SEARCH_INDEX)
+        If Not m_frmMain.optExpert.Checked Then
+            If m_frmMain.chkStemming.Checked Then objJob.SearchFlags = objJob.SearchFlags Or dtSearch.Engine.SearchFlags.dtsSearchStemming
+            If m_frmMain.chkSynonym.Checked Then objJob.SearchFlags = objJob.SearchFlags Or dtSearch.Engine.SearchFlags.dtsSearchSynonyms
+            If m_frmMain.chkPhonic.Checked Then objJob.SearchFlags = objJob.SearchFlags Or dtSearch.Engine.SearchFlags.dtsSearchPhonic
+            If m_frmMain.chkFuzzy.Checked Then
+                objJob.SearchFlags = objJob.SearchFlags Or dtSearch.Engine.SearchFlags.dtsSearchFuzzy
+                objJob.Fuzziness = CInt(m_frmMain.cboFuzziness.Text)
+            End If
+        End If
+        objJob.ContextWords = CInt(m_frmMain.cboWordsOfContext.Text)
+        ' The hits are marked with characters no page holds, and become colour after the escaping.
+        objJob.BeforeHit = ChrW(1)
+        objJob.AfterHit = ChrW(2)
+        objJob.StatusHandler = Me
+
+        m_frmMain.cmdDoSearch.Text = "Cancel"
+        m_frmMain.lblSearchStatus.Text = "Searching..."
+        Try
+            objJob.Execute()
+        Catch ex As ArgumentException
+            m_frmMain.lblSearchStatus.Text = ex.Message
+            Exit Sub
+        Finally
+            m_frmMain.cmdDoSearch.Text = "Search"
+        End Try
+
+        dtHits.Columns.Add("ActualPageNum", GetType(Integer))
+        dtHits.Columns.Add("DisplayPageNum", GetType(String))
+        dtHits.Columns.Add("Context", GetType(String))
+        m_dicHitWords.Clear()
+        For iCtr = 0 To objJob.Results.Count - 1
+            objItem = objJob.Results(iCtr)
+            dtHits.Rows.Add(objItem.PageNumber, GetDisplayPageNum(objItem.PageNumber), GetContextRtf(objItem.Context))
+            m_dicHitWords(objItem.PageNumber) = objItem.HitWords
+        Next
+        m_frmMain.ugrdHitDetails.DataSource = dtHits
+        m_frmMain.UltraGrid1.DataSource = dtHits
+        m_frmMain.SetGridAppearance()
+
+        If objJob.Cancelled Then
+            m_boolSearchCancelled = True
+            m_frmMain.ShowSearchCancelledLabel()
+        ElseIf dtHits.Rows.Count = 0 Then
+            m_frmMain.lblSearchStatus.Text = "No pages were found for: " & strTerm
+        Else
+            m_frmMain.lblSearchStatus.Text = dtHits.Rows.Count & " page(s) found for: " & strTerm & " - double-click a page to show it"
+        End If
     End Sub
+
+    ''' <summary>
+    ''' The request for the search mode: any of the words, the words within N words of each other,
+    ''' the exact phrase, or the request as typed (Expert).
+    ''' </summary>
+    Private Function GetSearchRequest(ByVal strTerm As String) As String
+        Dim strWords() As String = strTerm.Replace(ControlChars.Quote, " ").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+
+        ' Each word is quoted, so that a word such as "and" is not taken for an operator.
+        For iCtr As Integer = 0 To strWords.Length - 1
+            strWords(iCtr) = ControlChars.Quote & strWords(iCtr) & ControlChars.Quote
+        Next
+        If m_frmMain.optAnyWords.Checked Then Return String.Join(" OR ", strWords)
+        If m_frmMain.optNear.Checked Then Return String.Join(" w/" & m_frmMain.cboProximity.Text & " ", strWords)
+        If m_frmMain.optExactPhrase.Checked Then Return ControlChars.Quote & String.Join(" ", strWords).Replace(ControlChars.Quote, "") & ControlChars.Quote
+        Return strTerm
+    End Function
+
+    ' Pages of the book as the page box numbers them: the front matter in roman numbers.
+    Private Function GetDisplayPageNum(ByVal iPage As Integer) As String
+        Dim strUnits() As String = {"", "i", "ii", "iii", "iv", "v", "vi", "vii", "viii", "ix"}
+
+        If iPage > FRONT_MATTER_PAGES Then Return CStr(iPage - FRONT_MATTER_PAGES)
+        Return New String("x"c, iPage \ 10) & strUnits(iPage Mod 10)
+    End Function
+
+    ' The context as rich text, its hit words bold in the grid highlight colour.
+    Private Function GetContextRtf(ByVal strContext As String) As String
+        Dim clrGrid As Color = m_frmMain.picGridHighlightColour.BackColor
+
+        strContext = strContext.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+        strContext = strContext.Replace(ChrW(1), "\cf1\b ").Replace(ChrW(2), "\cf0\b0 ")
+        Return "{\rtf1\ansi{\colortbl ;\red" & clrGrid.R & "\green" & clrGrid.G & "\blue" & clrGrid.B & ";}" & strContext & "}"
+    End Function
+
+    ' Asked by the search before each page: the Search button's clicks are handled meanwhile.
+    Private Function CheckForAbort() As dtSearch.Engine.AbortValue Implements dtSearch.Engine.ISearchStatusHandler.CheckForAbort
+        Application.DoEvents()
+        If m_boolCancelSearch Then Return dtSearch.Engine.AbortValue.Cancel
+        Return dtSearch.Engine.AbortValue.Continue
+    End Function
 
     Friend Property CancelSearch() As Boolean
         Get
@@ -495,16 +639,61 @@ Public Class clsLogic
         End Set
     End Property
 
+    ''' <summary>
+    ''' Shows the page of the active result on the book's tab, its hit words highlighted while
+    ''' highlighting is on.
+    ''' </summary>
     Friend Sub ShowThisHit()
-        ' Filled by the issue "Full-text search".
+        Dim objRow As Infragistics.Win.UltraWinGrid.UltraGridRow = m_frmMain.ugrdHitDetails.ActiveRow
+
+        If objRow Is Nothing Then Exit Sub
+        m_iHitPage = CInt(objRow.Cells("ActualPageNum").Value)
+        m_frmMain.tabMain.SelectedTab = m_frmMain.tabPgeMain
+        m_frmMain.GetViewer(m_frmMain.tabPgeMain).currentPage = m_iHitPage
+        ShowHighlights()
     End Sub
 
+    Private Sub ShowHighlights()
+        If m_boolHighlightingOn AndAlso m_dicHitWords.ContainsKey(m_iHitPage) Then
+            m_frmMain.AxXpdfViewerMain.highlightWords(m_iHitPage, m_dicHitWords(m_iHitPage), m_frmMain.picPDFHighlightColour.BackColor)
+        Else
+            m_frmMain.AxXpdfViewerMain.clearHighlights()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Turns highlighting on or off: the command's text and lightbulb, and the hit shown.
+    ''' </summary>
     Friend Sub HighlightingOn()
-        ' Filled by the issue "Full-text search".
+        m_boolHighlightingOn = Not m_boolHighlightingOn
+        ShowHighlightingState()
+        ShowHighlights()
     End Sub
 
+    Private Sub ShowHighlightingState()
+        If m_boolHighlightingOn Then
+            m_frmMain.c1cmdToggleHighlight.Text = "Highlighting On"
+            m_frmMain.c1cmdToggleHighlight.Image = m_frmMain.picHighlightOn.Image
+        Else
+            m_frmMain.c1cmdToggleHighlight.Text = "Highlighting Off"
+            m_frmMain.c1cmdToggleHighlight.Image = m_frmMain.picHighlightOff.Image
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user choose the PDF and grid highlight colours, starting from the current ones.
+    ''' </summary>
     Friend Sub SetHighlightColour(ByVal objMainForm As frmMain)
-        ' Filled by the issue "Full-text search".
+        Dim frmColours As New frmHighlightColour
+
+        frmColours.lblPDFHighlightColour.BackColor = objMainForm.picPDFHighlightColour.BackColor
+        frmColours.lblGridHighlightColour.ForeColor = objMainForm.picGridHighlightColour.BackColor
+        If frmColours.ShowDialog(objMainForm) = DialogResult.OK Then
+            objMainForm.picPDFHighlightColour.BackColor = frmColours.lblPDFHighlightColour.BackColor
+            objMainForm.picGridHighlightColour.BackColor = frmColours.lblGridHighlightColour.ForeColor
+            ShowHighlights()
+        End If
+        frmColours.Dispose()
     End Sub
 
 #End Region

@@ -670,7 +670,20 @@ Namespace Infragistics.Win.UltraWinGrid
                 e.Graphics.FillRectangle(objBrush, e.CellBounds)
             End Using
             e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
-            TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, rText, If(blnSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Dim objEditor As RichTextEditor = DisplayLayout.Bands(0).ColumnList(e.ColumnIndex).Editor
+            Dim clrText As Color = If(blnSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor)
+            If objEditor Is Nothing OrElse Not Convert.ToString(e.Value).TrimStart().StartsWith("{\rtf") Then
+                TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, rText, clrText, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Else
+                ' Rich text is laid out word by word, a coloured word in its colour, black ones in the row's.
+                Dim ptWord As Point = rText.Location
+                For Each objWord As KeyValuePair(Of String, Color) In objEditor.GetColouredWords(e.Value)
+                    Dim szWord As Size = TextRenderer.MeasureText(objWord.Key & " ", e.CellStyle.Font, Size.Empty, TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding)
+                    If ptWord.X > rText.Left AndAlso ptWord.X + szWord.Width > rText.Right Then ptWord = New Point(rText.Left, ptWord.Y + szWord.Height)
+                    TextRenderer.DrawText(e.Graphics, objWord.Key, e.CellStyle.Font, ptWord, If(objWord.Value.ToArgb() = Color.Black.ToArgb(), clrText, objWord.Value), TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding)
+                    ptWord.X += szWord.Width
+                Next
+            End If
             e.Handled = True
         End Sub
 

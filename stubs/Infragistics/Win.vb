@@ -80,7 +80,8 @@ End Namespace
 Namespace Infragistics.Win.EmbeddableEditors
 
     ''' <summary>
-    ''' Set as a grid column's Editor: the cells keep their RTF as the value and show its text.
+    ''' Set as a grid column's Editor: the cells keep their RTF as the value and show its text, a
+    ''' coloured word in its colour.
     ''' </summary>
     Public Class RichTextEditor
         Private m_Converter As RichTextBox
@@ -104,6 +105,22 @@ Namespace Infragistics.Win.EmbeddableEditors
                 m_Cache(strValue) = strText
             End If
             Return strText
+        End Function
+
+        ''' <summary>The words of an RTF value, each with the colour of its first letter.</summary>
+        Friend Function GetColouredWords(ByVal value As Object) As List(Of KeyValuePair(Of String, Color))
+            Dim lstWords As New List(Of KeyValuePair(Of String, Color))
+            Dim iStart As Integer
+            If m_Converter Is Nothing Then m_Converter = New RichTextBox
+            m_Converter.Rtf = value.ToString()
+            For Each strWord As String In m_Converter.Text.Split(" "c)
+                If strWord <> "" Then
+                    m_Converter.Select(iStart, 1)
+                    lstWords.Add(New KeyValuePair(Of String, Color)(strWord, m_Converter.SelectionColor))
+                End If
+                iStart += strWord.Length + 1
+            Next
+            Return lstWords
         End Function
     End Class
 
