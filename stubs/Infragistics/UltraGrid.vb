@@ -518,12 +518,15 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        ''' <summary>The row holding the current cell, or Nothing.</summary>
-        Public ReadOnly Property ActiveRow() As UltraGridRow
+        ''' <summary>The row holding the current cell, or Nothing; setting it moves the current cell there.</summary>
+        Public Property ActiveRow() As UltraGridRow
             Get
                 If InnerGrid.CurrentRow Is Nothing Then Return Nothing
                 Return RowFor(InnerGrid.CurrentRow)
             End Get
+            Set(ByVal value As UltraGridRow)
+                InnerGrid.CurrentCell = value.GridRow.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+            End Set
         End Property
 
         Public Property DataSource() As Object
