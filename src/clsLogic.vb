@@ -610,6 +610,7 @@ Public Class clsLogic
         Dim clrGrid As Color = m_frmMain.picGridHighlightColour.BackColor
 
         strContext = strContext.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+        strContext = Text.RegularExpressions.Regex.Replace(strContext, "[^\x00-\x7F]", Function(m) "\u" & AscW(m.Value(0)) & "?")
         strContext = strContext.Replace(ChrW(1), "\cf1\b ").Replace(ChrW(2), "\cf0\b0 ")
         Return "{\rtf1\ansi{\colortbl ;\red" & clrGrid.R & "\green" & clrGrid.G & "\blue" & clrGrid.B & ";}" & strContext & "}"
     End Function

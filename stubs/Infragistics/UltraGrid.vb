@@ -680,11 +680,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Else
                 ' Rich text is laid out word by word, a coloured word in its colour, black ones in the row's.
                 Dim ptWord As Point = rText.Location
+                Dim eFlags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding
+                Dim iSpace As Integer = TextRenderer.MeasureText("a a", e.CellStyle.Font, Size.Empty, eFlags).Width - TextRenderer.MeasureText("aa", e.CellStyle.Font, Size.Empty, eFlags).Width
                 For Each objWord As KeyValuePair(Of String, Color) In objEditor.GetColouredWords(e.Value)
-                    Dim szWord As Size = TextRenderer.MeasureText(objWord.Key & " ", e.CellStyle.Font, Size.Empty, TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding)
+                    Dim szWord As Size = TextRenderer.MeasureText(objWord.Key, e.CellStyle.Font, Size.Empty, eFlags)
                     If ptWord.X > rText.Left AndAlso ptWord.X + szWord.Width > rText.Right Then ptWord = New Point(rText.Left, ptWord.Y + szWord.Height)
-                    TextRenderer.DrawText(e.Graphics, objWord.Key, e.CellStyle.Font, ptWord, If(objWord.Value.ToArgb() = Color.Black.ToArgb(), clrText, objWord.Value), TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding)
-                    ptWord.X += szWord.Width
+                    TextRenderer.DrawText(e.Graphics, objWord.Key, e.CellStyle.Font, ptWord, If(objWord.Value.ToArgb() = Color.Black.ToArgb(), clrText, objWord.Value), eFlags)
+                    ptWord.X += szWord.Width + iSpace
                 Next
             End If
             e.Handled = True
