@@ -103,7 +103,7 @@ Namespace dtSearch.Engine
                             Dim objPage As New clsPage With {.strText = lstText.ToArray(), .strStripped = lstStripped.ToArray(),
                                 .strWord = lstStripped.Select(AddressOf LowerWord).ToArray(), .dicSynonyms = dicSynonyms}
                             Dim lstGroups = Evaluate(objRoot, objPage)
-                            If lstGroups.Count > 0 Then _Results.m_lstItems.Add(MakeItem(strFile, iPage, objPage, lstGroups))
+                            If lstGroups.Count > 0 Then _Results.m_lstItems.Add(MakeItem(iPage, objPage, lstGroups))
                         Next
                     End Using
                 Next
@@ -111,7 +111,7 @@ Namespace dtSearch.Engine
         End Sub
 
         ' The result item of a matching page: its hits, and the context around the first hit group.
-        Private Function MakeItem(ByVal strFile As String, ByVal iPage As Integer, ByVal objPage As clsPage, ByVal lstGroups As List(Of Integer())) As SearchResultsItem
+        Private Function MakeItem(ByVal iPage As Integer, ByVal objPage As clsPage, ByVal lstGroups As List(Of Integer())) As SearchResultsItem
             Dim setHits As New SortedSet(Of Integer)(lstGroups.SelectMany(Function(g) g))
             Dim iFirst() As Integer = lstGroups.OrderBy(Function(g) g(0)).ThenByDescending(Function(g) g(g.Length - 1)).First()
             Dim iFrom As Integer = Math.Max(0, iFirst(0) - ContextWords)
@@ -120,7 +120,7 @@ Namespace dtSearch.Engine
             For iCtr As Integer = iFrom To iTo
                 lstContext.Add(If(setHits.Contains(iCtr), BeforeHit & objPage.strText(iCtr) & AfterHit, objPage.strText(iCtr)))
             Next
-            Return New SearchResultsItem With {.Filename = strFile, .PageNumber = iPage, .HitCount = setHits.Count,
+            Return New SearchResultsItem With {.PageNumber = iPage,
                 .HitWords = setHits.Select(Function(i) objPage.strStripped(i)).Distinct(StringComparer.OrdinalIgnoreCase).ToArray(),
                 .Context = String.Join(" ", lstContext)}
         End Function
@@ -355,12 +355,8 @@ Namespace dtSearch.Engine
 
     ''' <summary>One page that matches the request.</summary>
     Public Class SearchResultsItem
-        ''' <summary>Full path of the PDF.</summary>
-        Public Property Filename As String
-        ''' <summary>1-based page in that PDF.</summary>
+        ''' <summary>1-based page in its PDF.</summary>
         Public Property PageNumber As Integer
-        ''' <summary>Hit words on the page.</summary>
-        Public Property HitCount As Integer
         ''' <summary>The matched words as written on the page, punctuation stripped, each distinct one once.</summary>
         Public Property HitWords As String()
         ''' <summary>The words around the first hit, each hit wrapped in BeforeHit and AfterHit.</summary>
