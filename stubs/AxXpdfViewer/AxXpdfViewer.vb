@@ -101,7 +101,6 @@ Namespace AxXpdfViewer
                 ReDim m_lstWords(objDoc.NumberOfPages - 1)
                 For iCtr = 1 To objDoc.NumberOfPages
                     Dim objPage As Content.Page = objDoc.GetPage(iCtr)
-                    m_strPageText(iCtr - 1) = String.Join(" ", objPage.GetWords().Select(Function(w) w.Text))
                     m_iPageRotation(iCtr - 1) = objPage.Rotation.Value
                     m_szPage(iCtr - 1) = New SizeF(CSng(objPage.Width), CSng(objPage.Height))
                     m_lstWords(iCtr - 1) = New List(Of KeyValuePair(Of String, RectangleF))
@@ -112,6 +111,7 @@ Namespace AxXpdfViewer
                         m_lstWords(iCtr - 1).Add(New KeyValuePair(Of String, RectangleF)(objWord.Text,
                             New RectangleF(CSng(objWord.BoundingBox.Left), CSng(dblTop), CSng(objWord.BoundingBox.Width), CSng(dblSize))))
                     Next
+                    m_strPageText(iCtr - 1) = String.Join(" ", m_lstWords(iCtr - 1).Select(Function(w) w.Key))
                 Next
                 Dim objOutline As Outline.Bookmarks = Nothing
                 Dim lstPages As New List(Of Integer)
