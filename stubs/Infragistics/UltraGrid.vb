@@ -674,15 +674,16 @@ Namespace Infragistics.Win.UltraWinGrid
             End Using
             e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
             Dim objEditor As RichTextEditor = DisplayLayout.Bands(0).ColumnList(e.ColumnIndex).Editor
+            Dim lstWords As List(Of KeyValuePair(Of String, Color)) = If(objEditor Is Nothing, Nothing, objEditor.GetColouredWords(e.Value))
             Dim clrText As Color = If(blnSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor)
-            If objEditor Is Nothing OrElse Not Convert.ToString(e.Value).TrimStart().StartsWith("{\rtf") Then
+            If lstWords Is Nothing Then
                 TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, rText, clrText, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             Else
                 ' Rich text is laid out word by word, a coloured word in its colour, black ones in the row's.
                 Dim ptWord As Point = rText.Location
                 Dim eFlags As TextFormatFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.NoPadding
                 Dim iSpace As Integer = TextRenderer.MeasureText("a a", e.CellStyle.Font, Size.Empty, eFlags).Width - TextRenderer.MeasureText("aa", e.CellStyle.Font, Size.Empty, eFlags).Width
-                For Each objWord As KeyValuePair(Of String, Color) In objEditor.GetColouredWords(e.Value)
+                For Each objWord As KeyValuePair(Of String, Color) In lstWords
                     Dim szWord As Size = TextRenderer.MeasureText(objWord.Key, e.CellStyle.Font, Size.Empty, eFlags)
                     If ptWord.X > rText.Left AndAlso ptWord.X + szWord.Width > rText.Right Then ptWord = New Point(rText.Left, ptWord.Y + szWord.Height)
                     TextRenderer.DrawText(e.Graphics, objWord.Key, e.CellStyle.Font, ptWord, If(objWord.Value.ToArgb() = Color.Black.ToArgb(), clrText, objWord.Value), eFlags)

@@ -86,12 +86,13 @@ Namespace Infragistics.Win.EmbeddableEditors
     Public Class RichTextEditor
         Private m_Converter As RichTextBox
         Private m_Cache As New Dictionary(Of String, String)
+        Private m_WordCache As New Dictionary(Of String, List(Of KeyValuePair(Of String, Color)))
 
         ''' <summary>The text a cell value shows: RTF is converted to plain text, anything else is shown as is.</summary>
         Friend Function GetDisplayText(ByVal value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
             Dim strValue As String = value.ToString()
-            If Not strValue.TrimStart().StartsWith("{\rtf") Then Return strValue
+            If Not IsRtf(strValue) Then Return strValue
 
             Dim strText As String = Nothing
             If Not m_Cache.TryGetValue(strValue, strText) Then
@@ -107,12 +108,21 @@ Namespace Infragistics.Win.EmbeddableEditors
             Return strText
         End Function
 
-        ''' <summary>The words of an RTF value, each with the colour of its first letter.</summary>
+        Private Shared Function IsRtf(ByVal strValue As String) As Boolean
+            Return strValue.TrimStart().StartsWith("{\rtf")
+        End Function
+
+        ''' <summary>The words of an RTF value, each with the colour of its first letter; Nothing for other values.</summary>
         Friend Function GetColouredWords(ByVal value As Object) As List(Of KeyValuePair(Of String, Color))
-            Dim lstWords As New List(Of KeyValuePair(Of String, Color))
+            Dim lstWords As List(Of KeyValuePair(Of String, Color)) = Nothing
             Dim iStart As Integer
+            Dim strValue As String = Convert.ToString(value)
+            If Not IsRtf(strValue) Then Return Nothing
+            If m_WordCache.TryGetValue(strValue, lstWords) Then Return lstWords
+
+            lstWords = New List(Of KeyValuePair(Of String, Color))
             If m_Converter Is Nothing Then m_Converter = New RichTextBox
-            m_Converter.Rtf = value.ToString()
+            m_Converter.Rtf = strValue
             For Each strWord As String In m_Converter.Text.Split(" "c)
                 If strWord <> "" Then
                     m_Converter.Select(iStart, 1)
@@ -120,6 +130,7 @@ Namespace Infragistics.Win.EmbeddableEditors
                 End If
                 iStart += strWord.Length + 1
             Next
+            m_WordCache(strValue) = lstWords
             Return lstWords
         End Function
     End Class
