@@ -25,24 +25,25 @@ Friend Module Helpers
         tmr.Start()
     End Sub
 
-    Friend Function FindControl(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strName As String = "") As T
+    ''' <summary>
+    ''' Every control of type T inside ctlParent, at any depth, each before its own children.
+    ''' </summary>
+    Friend Iterator Function AllControls(Of T As Control)(ByVal ctlParent As Control) As IEnumerable(Of T)
         For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is T AndAlso (strName = "" OrElse ctl.Name = strName) Then Return CType(ctl, T)
-            Dim ctlFound As T = FindControl(Of T)(ctl, strName)
-            If ctlFound IsNot Nothing Then Return ctlFound
+            If TypeOf ctl Is T Then Yield CType(ctl, T)
+            For Each ctlChild As T In AllControls(Of T)(ctl)
+                Yield ctlChild
+            Next
         Next
-        Return Nothing
+    End Function
+
+    Friend Function FindControl(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strName As String = "") As T
+        Return AllControls(Of T)(ctlParent).FirstOrDefault(Function(ctl) strName = "" OrElse ctl.Name = strName)
     End Function
 
     Friend Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso ctl.Text.Replace("&", "") = strText Then Return CType(ctl, Button)
-            Dim btnFound As Button = FindButton(ctl, strText)
-            If btnFound IsNot Nothing Then Return btnFound
-        Next
-        Return Nothing
+        Return AllControls(Of Button)(ctlParent).FirstOrDefault(Function(btn) btn.Text.Replace("&", "") = strText)
     End Function
-
 
     ''' <summary>
     ''' Raises a control's event through its On... method, as the control does on user input.

@@ -209,15 +209,6 @@ Public Class ViewerTests
         frm.Dispose()
     End Sub
 
-    Private Shared Iterator Function AllControls(Of T As Control)(ByVal ctlParent As Control) As IEnumerable(Of T)
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is T Then Yield CType(ctl, T)
-            For Each ctlChild As T In AllControls(Of T)(ctl)
-                Yield ctlChild
-            Next
-        Next
-    End Function
-
     <Fact>
     Public Sub PageModeTogglesAndADragScrollsThePage()
         Dim objLogic As clsLogic = Nothing
