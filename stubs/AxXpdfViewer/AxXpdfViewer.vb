@@ -51,6 +51,7 @@ Namespace AxXpdfViewer
         Private m_iOutlineLevel() As Integer = New Integer() {}
         Private m_iRotate As Integer
         Private m_boolContinuousMode As Boolean
+        ' How far the view has moved right of and down from the page's top-left corner, in pixels.
         Private m_iScrollX As Integer
         Private m_iScrollY As Integer
         ' Per page: its size and its words with their boxes, in points from the top-left corner.
@@ -225,14 +226,10 @@ Namespace AxXpdfViewer
             End Set
         End Property
 
-        Public Property rotate As Integer
+        Public ReadOnly Property rotate As Integer
             Get
                 Return m_iRotate
             End Get
-            Set(ByVal Value As Integer)
-                m_iRotate = Value
-                Invalidate()
-            End Set
         End Property
 
         ''' <summary>
@@ -255,19 +252,6 @@ Namespace AxXpdfViewer
             Loop
             Invalidate()
         End Sub
-
-        ' How far the view has moved right of and down from the page's top-left corner, in pixels.
-        Public ReadOnly Property scrollX As Integer
-            Get
-                Return m_iScrollX
-            End Get
-        End Property
-
-        Public ReadOnly Property scrollY As Integer
-            Get
-                Return m_iScrollY
-            End Get
-        End Property
 
         ''' <summary>
         ''' The zoom in percent; -1 fits the whole page in the window, -2 fits its width.

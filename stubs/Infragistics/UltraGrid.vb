@@ -382,17 +382,6 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ''' <summary>Setting True selects the row (only it, when rows are single-select).</summary>
-        Public Property Selected() As Boolean
-            Get
-                Return GridRow.Selected
-            End Get
-            Set(ByVal value As Boolean)
-                If value AndAlso Not GridRow.DataGridView.MultiSelect Then GridRow.DataGridView.ClearSelection()
-                GridRow.Selected = value
-            End Set
-        End Property
-
         ''' <summary>Cells(key) or Cells(index).</summary>
         Public ReadOnly Property Cells(ByVal keyOrIndex As Object) As UltraGridCell
             Get
@@ -420,8 +409,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
 
         Public Function GetUIElement() As UIElement
-            Dim objGrid As DataGridView = Row.GridRow.DataGridView
-            Return New UIElement(objGrid, objGrid.GetCellDisplayRectangle(Column.GridColumn.Index, Row.Index, False))
+            Return New UIElement
         End Function
     End Class
 
@@ -518,15 +506,12 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        ''' <summary>The row holding the current cell, or Nothing; setting it moves the current cell there.</summary>
-        Public Property ActiveRow() As UltraGridRow
+        ''' <summary>The row holding the current cell, or Nothing.</summary>
+        Public ReadOnly Property ActiveRow() As UltraGridRow
             Get
                 If InnerGrid.CurrentRow Is Nothing Then Return Nothing
                 Return RowFor(InnerGrid.CurrentRow)
             End Get
-            Set(ByVal value As UltraGridRow)
-                InnerGrid.CurrentCell = value.GridRow.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-            End Set
         End Property
 
         Public Property DataSource() As Object

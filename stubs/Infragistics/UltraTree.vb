@@ -28,42 +28,10 @@ Namespace Infragistics.Win.UltraWinTree
             Name = key
         End Sub
 
-        Public ReadOnly Property Key() As String
-            Get
-                Return Name
-            End Get
-        End Property
-
         Public Shadows ReadOnly Property Nodes() As TreeNodesCollection
             Get
                 Return New TreeNodesCollection(MyBase.Nodes)
             End Get
-        End Property
-
-        Public Property Expanded() As Boolean
-            Get
-                Return IsExpanded
-            End Get
-            Set(ByVal value As Boolean)
-                If value Then Expand() Else Collapse()
-            End Set
-        End Property
-
-        ''' <summary>Setting True selects the node as a user click would, raising the tree's AfterSelect.</summary>
-        Public Property Selected() As Boolean
-            Get
-                Return Not TreeView Is Nothing AndAlso TreeView.SelectedNode Is Me
-            End Get
-            Set(ByVal value As Boolean)
-                If TreeView Is Nothing Then Exit Property
-                If value Then
-                    ' The TreeView raises AfterSelect only once it has a window, as the vendor's tree always does.
-                    If Not TreeView.IsHandleCreated Then TreeView.Handle.ToString()
-                    TreeView.SelectedNode = Me
-                ElseIf TreeView.SelectedNode Is Me Then
-                    TreeView.SelectedNode = Nothing
-                End If
-            End Set
         End Property
     End Class
 
@@ -80,18 +48,6 @@ Namespace Infragistics.Win.UltraWinTree
             m_Nodes.Add(objNode)
             Return objNode
         End Function
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return m_Nodes.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraTreeNode
-            Get
-                Return CType(m_Nodes(index), UltraTreeNode)
-            End Get
-        End Property
 
         Public Sub Clear()
             m_Nodes.Clear()
@@ -147,13 +103,10 @@ Namespace Infragistics.Win.UltraWinTree
 
         Public ReadOnly Property Override() As New UltraTreeOverride
 
-        Public Property Indent() As Integer
+        Public ReadOnly Property Indent() As Integer
             Get
                 Return m_Tree.Indent
             End Get
-            Set(ByVal value As Integer)
-                m_Tree.Indent = value
-            End Set
         End Property
 
         Public Sub ExpandAll()

@@ -63,15 +63,9 @@ Namespace Infragistics.Win
         Public ReadOnly Property FontData() As New FontData
     End Class
 
-    ''' <summary>The on-screen part of a grid cell: the control that shows it and where.</summary>
+    ''' <summary>The on-screen part of a grid cell; the program only asks for it.</summary>
     Public Class UIElement
-        Public ReadOnly Property Control() As Control
-        ''' <summary>The cell's rectangle in the control's client coordinates (empty when scrolled out of view).</summary>
-        Public ReadOnly Property Rect() As Rectangle
-
-        Friend Sub New(ByVal objControl As Control, ByVal rect As Rectangle)
-            Me.Control = objControl
-            Me.Rect = rect
+        Friend Sub New()
         End Sub
     End Class
 

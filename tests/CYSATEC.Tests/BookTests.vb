@@ -14,12 +14,13 @@ Public Class BookTests
     Public Sub TheBookOpensAtItsFirstPageWithItsContentsAndAnnexes()
         Dim objLogic As clsLogic = Nothing
         Dim frm As frmMain = OpenBook(objLogic)
-        Dim objChapter As Infragistics.Win.UltraWinTree.UltraTreeNode
+        Dim tvwTree As TreeView = FindControl(Of TreeView)(frm.utvTree)
+        Dim objChapter As TreeNode
 
         Assert.Equal(BOOK_PAGES, frm.AxXpdfViewerMain.numPages)
         Assert.Equal("i", frm.txtPgNum.Text)
-        Assert.Equal(4, frm.utvTree.Nodes.Count)
-        objChapter = frm.utvTree.Nodes(2)
+        Assert.Equal(4, tvwTree.Nodes.Count)
+        objChapter = tvwTree.Nodes(2)
         Assert.Equal("3 Pilotage", objChapter.Text)
         Assert.Equal("3.1 Master and pilot exchange", objChapter.Nodes(0).Text)
         Assert.Equal(10, CType(objChapter.Nodes(0).Tag, clsBookmarkData).iPage)
@@ -88,15 +89,18 @@ Public Class BookTests
         Dim objLogic As clsLogic = Nothing
         Dim frm As frmMain = OpenBook(objLogic)
         Dim iWidth As Integer = frm.panTree.Width
+        Dim tvwTree As TreeView = FindControl(Of TreeView)(frm.utvTree)
 
-        frm.utvTree.Nodes(1).Nodes(0).Selected = True
+        ' A click selects a node of the tree's window; the TreeView raises AfterSelect only once it has one.
+        tvwTree.Handle.ToString()
+        tvwTree.SelectedNode = tvwTree.Nodes(1).Nodes(0)
         Assert.Equal(8, frm.AxXpdfViewerMain.currentPage)
         Assert.Equal("4 of 8", frm.txtPgNum.Text)
 
         frm.c1cmdLinkExpandTOC.PerformClick()
-        Assert.All(frm.utvTree.Nodes, Sub(objNode) Assert.True(objNode.Expanded))
+        Assert.All(tvwTree.Nodes.Cast(Of TreeNode), Sub(objNode) Assert.True(objNode.IsExpanded))
         frm.c1cmdLinkCollapseTOC.PerformClick()
-        Assert.All(frm.utvTree.Nodes, Sub(objNode) Assert.False(objNode.Expanded))
+        Assert.All(tvwTree.Nodes.Cast(Of TreeNode), Sub(objNode) Assert.False(objNode.IsExpanded))
 
         frm.c1cmdLinkBookmarks.PerformClick()
         Assert.False(objLogic.IsTreeVisible)
@@ -119,7 +123,7 @@ Public Class BookTests
         Assert.Equal(objLogic.GetSpaceNeededForGrid(frm.ugrdAnnexB), frm.ugrpAnnexBGrid.Height)
         Assert.True(frm.ugrdAnnexB.Height >= frm.ugrdAnnexB.Rows(0).Height + frm.ugrdAnnexB.Rows(1).Height)
 
-        frm.ugrdAnnexB.Rows(1).Selected = True
+        ClickRow(frm.ugrdAnnexB, 1)
         Raise(frm.ugrdAnnexB, "OnClick", EventArgs.Empty)
         Assert.Equal(2, frm.AxXpdfViewerAnnexB.numPages)
         Assert.Equal("1 of 2", frm.txtPgNum.Text)
@@ -221,7 +225,7 @@ Public Class BookTests
         Dim frm As frmMain = OpenBook(objLogic)
 
         frm.tabMain.SelectedTab = frm.tabPgeChecklist1
-        frm.ugrdAnnexA.Rows(0).Selected = True
+        ClickRow(frm.ugrdAnnexA, 0)
         Raise(frm.ugrdAnnexA, "OnClick", EventArgs.Empty)
         Assert.Equal(2, frm.AxXpdfViewerAnnexA.numPages)
         ' Annex pages have no front matter.
@@ -229,7 +233,7 @@ Public Class BookTests
         Assert.Equal("2 of 2", frm.txtPgNum.Text)
 
         frm.tabMain.SelectedTab = frm.tabPgeChecklist3
-        frm.ugrdAnnexC.Rows(1).Selected = True
+        ClickRow(frm.ugrdAnnexC, 1)
         Raise(frm.ugrdAnnexC, "OnClick", EventArgs.Empty)
         Assert.Equal(1, frm.AxXpdfViewerAnnexC.numPages)
         frm.Dispose()

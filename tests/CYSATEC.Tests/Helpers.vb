@@ -53,11 +53,28 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
+    ''' A private field, for state that nothing shows: the program's logic class, a viewer's scroll
+    ''' offsets and rotation.
+    ''' </summary>
+    Friend Function PrivateField(ByVal obj As Object, ByVal strName As String) As FieldInfo
+        Return obj.GetType.GetField(strName, BindingFlags.NonPublic Or BindingFlags.Instance)
+    End Function
+
+    ''' <summary>
     ''' The text of a message box (Mono's message box draws it and keeps it in a private field).
     ''' </summary>
     Friend Function MessageText(ByVal dlg As Form) As String
-        Return CStr(dlg.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
+        Return CStr(PrivateField(dlg, "msgbox_text").GetValue(dlg))
     End Function
+
+    ''' <summary>
+    ''' Selects a grid row as a click on it does: the current cell of the grid's inner DataGridView
+    ''' moves to the row, which selects it alone.
+    ''' </summary>
+    Friend Sub ClickRow(ByVal objGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal iRow As Integer)
+        Dim dgv As DataGridView = FindControl(Of DataGridView)(objGrid)
+        dgv.CurrentCell = dgv.Rows(iRow).Cells.Cast(Of DataGridViewCell).First(Function(objCell) objCell.Visible)
+    End Sub
 
     Friend Sub PressEnter(ByVal txt As TextBox, ByVal strText As String)
         txt.Text = strText
@@ -71,7 +88,7 @@ Friend Module Helpers
     Friend Function OpenBook(ByRef objLogic As clsLogic) As frmMain
         Dim frm As frmMain = modMain.StartProgram()
 
-        objLogic = CType(GetType(frmMain).GetField("m_objLogicClass", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), clsLogic)
+        objLogic = CType(PrivateField(frm, "m_objLogicClass").GetValue(frm), clsLogic)
         objLogic.GetSearchPrefs(frm)
         objLogic.LoadPDFs()
         For Each axViewer As AxXpdfViewer.AxXpdfViewer In {frm.AxXpdfViewerMain, frm.AxXpdfViewerAnnexA, frm.AxXpdfViewerAnnexB, frm.AxXPDFViewerAnnexC}

@@ -186,7 +186,7 @@ Public Class SearchTests
 
         frm.tabMain.SelectedTab = frm.tabPgeSearch
         PagesFound(frm, objLogic, "pilot")
-        frm.ugrdHitDetails.ActiveRow = frm.ugrdHitDetails.Rows(1)
+        ClickRow(frm.ugrdHitDetails, 1)
         Raise(frm.ugrdHitDetails, "OnKeyUp", New KeyEventArgs(Keys.Space))
         Assert.Same(frm.tabPgeMain, frm.tabMain.SelectedTab)
         Assert.Equal(10, frm.AxXpdfViewerMain.currentPage)
@@ -211,7 +211,7 @@ Public Class SearchTests
 
         frm.c1cmdLinkToggleHighlight.PerformClick()
         PagesFound(frm, objLogic, "pilot")
-        frm.ugrdHitDetails.ActiveRow = frm.ugrdHitDetails.Rows(1)
+        ClickRow(frm.ugrdHitDetails, 1)
         objLogic.ShowThisHit()
         AnswerNextDialog(Sub(dlg As Form)
                              Raise(FindControl(Of PictureBox)(dlg, "picBoxPDFColour8"), "OnClick", EventArgs.Empty)

@@ -17,6 +17,15 @@ Public Class ViewerTests
         Raise(axViewer, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
     End Sub
 
+    ' How far the viewer's view has moved right of and down from the page's corner: the viewer shows no number of it.
+    Private Shared Function ScrollX(ByVal axViewer As AxXpdfViewer.AxXpdfViewer) As Integer
+        Return CInt(PrivateField(axViewer, "m_iScrollX").GetValue(axViewer))
+    End Function
+
+    Private Shared Function ScrollY(ByVal axViewer As AxXpdfViewer.AxXpdfViewer) As Integer
+        Return CInt(PrivateField(axViewer, "m_iScrollY").GetValue(axViewer))
+    End Function
+
     ' Opens the book at page 9 with the line "The pilot joins ..." selected in Select Area mode.
     Private Shared Function SelectSecondLineOfPage9(ByRef objLogic As clsLogic) As frmMain
         Dim frm As frmMain = OpenBook(objLogic)
@@ -98,7 +107,7 @@ Public Class ViewerTests
         frm.c1cmdLinkZoomToRect.PerformClick()
         Assert.Equal(200, axViewer.zoom)
         Assert.Equal(9, axViewer.currentPage)
-        Assert.Equal(120, axViewer.scrollX)
+        Assert.Equal(120, ScrollX(axViewer))
 
         ' Select Area again ends the mode: the viewer sends its mouse events to the program again.
         frm.c1CmdLinkSelectArea.PerformClick()
@@ -189,7 +198,7 @@ Public Class ViewerTests
         Dim iPagesOffered As Integer
 
         frm.tabMain.SelectedTab = frm.tabPgeChecklist2
-        frm.ugrdAnnexB.Rows(1).Selected = True
+        ClickRow(frm.ugrdAnnexB, 1)
         Raise(frm.ugrdAnnexB, "OnClick", EventArgs.Empty)
 
         ' The dialog offers the document's two pages; the test prints to a file of the printer's.
@@ -223,11 +232,11 @@ Public Class ViewerTests
         ' The mouse goes 10 pixels left and 20 down from where it went down; the page follows it.
         Raise(axViewer, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 300, 0))
         Raise(axViewer, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 290, 320, 0))
-        Assert.Equal(10, axViewer.scrollX)
-        Assert.Equal(-20, axViewer.scrollY)
+        Assert.Equal(10, ScrollX(axViewer))
+        Assert.Equal(-20, ScrollY(axViewer))
         Raise(axViewer, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 290, 320, 0))
         Raise(axViewer, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 280, 340, 0))
-        Assert.Equal(10, axViewer.scrollX)
+        Assert.Equal(10, ScrollX(axViewer))
         frm.Dispose()
     End Sub
 
@@ -240,11 +249,11 @@ Public Class ViewerTests
         Dim frm As frmMain = OpenBook(objLogic)
         Dim axViewer As AxXpdfViewer.AxXpdfViewer = frm.AxXpdfViewerMain
 
-        axViewer.rotate = iRotate
+        PrivateField(axViewer, "m_iRotate").SetValue(axViewer, iRotate)
         Raise(axViewer, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 300, 0))
         Raise(axViewer, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 290, 320, 0))
-        Assert.Equal(iScrollX, axViewer.scrollX)
-        Assert.Equal(iScrollY, axViewer.scrollY)
+        Assert.Equal(iScrollX, ScrollX(axViewer))
+        Assert.Equal(iScrollY, ScrollY(axViewer))
         frm.Dispose()
     End Sub
 
