@@ -53,8 +53,8 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
-    ''' A private field, for state that nothing shows: the program's logic class, a viewer's scroll
-    ''' offsets and rotation.
+    ''' A private field, for state that no public member gives: the program's logic class, a message
+    ''' box's text, a viewer's scroll offsets and rotation.
     ''' </summary>
     Friend Function PrivateField(ByVal obj As Object, ByVal strName As String) As FieldInfo
         Return obj.GetType.GetField(strName, BindingFlags.NonPublic Or BindingFlags.Instance)
