@@ -71,6 +71,7 @@ Public Class clsRegisterPDFViewer
                 ' been created empty, so DeleteSubKey can remove it.
                 Registry.LocalMachine.DeleteSubKey(strKey & "X")
             End If
+            If Not regkBCR Is Nothing Then regkBCR.Close()
 
             Return True
 
@@ -95,6 +96,7 @@ Public Class clsRegisterPDFViewer
                 regkBCR = Registry.CurrentUser.CreateSubKey(strKey & "X")
                 Registry.CurrentUser.DeleteSubKey(strKey & "X")
             End If
+            If Not regkBCR Is Nothing Then regkBCR.Close()
 
             Return True
 
@@ -136,8 +138,8 @@ Public Class clsRegisterPDFViewer
             ' the same characters.
             If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus\1", "@", "131473") = False Then Return False
             If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories", "", "") = False Then Return False
-            If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502", "", "") = False Then Return False
-            If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502", "", "") = False Then Return False
+            If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502}", "", "") = False Then Return False
+            If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502}", "", "") = False Then Return False
             If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer", "@", "XpdfViewer Class") = False Then Return False
             If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CLSID", "@", "{4971A1E0-2254-11D7-BD2E-08004608C318}") = False Then Return False
             If Me.CheckVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CurVer", "@", "Xpdf.XpdfViewer.3") = False Then Return False
@@ -305,8 +307,8 @@ Public Class clsRegisterPDFViewer
     End Function
 
     ''' <summary>
-    ''' Returns False without touching sMsg when HKLM cannot be read, which leaves
-    ''' CheckOCXRegistration to try HKCU.
+    ''' Returns False without touching sMsg when HKLM cannot be read, or when repointing
+    ''' InprocServer32 fails, which leaves CheckOCXRegistration to try HKCU.
     ''' </summary>
     Private Function IsRegisteredHKLM(ByRef sMsg As String) As Boolean
 
@@ -320,6 +322,7 @@ Public Class clsRegisterPDFViewer
                 ' A missing default value yields "", and File.Exists("") is False, so the code
                 ' falls through to the repair.
                 Dim ocxPath As String = subKey.GetValue(Nothing, "")
+                subKey.Close()
                 ' An existing file is accepted even when it differs from msPathToOCX.
                 If System.IO.File.Exists(ocxPath) Then Return True
 
@@ -328,8 +331,7 @@ Public Class clsRegisterPDFViewer
                     ' Only the InprocServer32 default is repointed to msPathToOCX. The TypeLib
                     ' win32 path and ToolboxBitmap32 keep the old location, because AllKeysExist
                     ' checks those keys for presence only.
-                    Me.WriteVal("HKLM", "SOFTWARE\Classes\" & strCLSIDKey & "\InprocServer32", "@", Me.msPathToOCX)
-                    Return True
+                    Return Me.WriteVal("HKLM", "SOFTWARE\Classes\" & strCLSIDKey & "\InprocServer32", "@", Me.msPathToOCX)
                 Else
                     ' ocxPath here is the registered location, which no longer exists.
                     sMsg = "You need to have XPdfViewer.ocx at " & ocxPath & vbNewLine & "If you run the program from a CD, you could need to use another CD drive"
@@ -380,7 +382,8 @@ Public Class clsRegisterPDFViewer
     End Function
 
     ''' <summary>
-    ''' Returns False with sMsg unchanged when the keys are incomplete and HKCU cannot be written.
+    ''' Returns False with sMsg unchanged when the keys are incomplete and HKCU cannot be written, or
+    ''' when repointing InprocServer32 fails.
     ''' </summary>
     Private Function IsRegisteredHKCU(ByRef sMsg As String) As Boolean
 
@@ -394,14 +397,14 @@ Public Class clsRegisterPDFViewer
                     'Check whether ocx path in HKCU registry points to ocx file
                     Dim subKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Classes\" & strCLSIDKey & "\InprocServer32", False)
                     Dim ocxPath As String = subKey.GetValue(Nothing, "")
+                    subKey.Close()
                     If System.IO.File.Exists(ocxPath) Then Return True
 
                     'Only write if we have access
                     If Me.mbCurrentUserWriteAccess Then
                         ' As in IsRegisteredHKLM, only InprocServer32 is repointed; the other path
                         ' entries keep their old location.
-                        Me.WriteVal("HKCU", "SOFTWARE\Classes\" & strCLSIDKey & "\InprocServer32", "@", Me.msPathToOCX)
-                        Return True
+                        Return Me.WriteVal("HKCU", "SOFTWARE\Classes\" & strCLSIDKey & "\InprocServer32", "@", Me.msPathToOCX)
                     Else
                         sMsg = "You need to have XPdfViewer.ocx at " & ocxPath & vbNewLine & "If you run the program from a CD, you could need to use another CD drive"
                         Return False
@@ -442,8 +445,8 @@ Public Class clsRegisterPDFViewer
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus", "", "")
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus\1", "@", "131473")
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories", "", "")
-            Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502", "", "")
-            Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502", "", "")
+            Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502}", "", "")
+            Me.WriteVal(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502}", "", "")
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer", "@", "XpdfViewer Class")
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CLSID", "@", "{4971A1E0-2254-11D7-BD2E-08004608C318}")
             Me.WriteVal(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CurVer", "@", "Xpdf.XpdfViewer.3")
@@ -476,14 +479,14 @@ Public Class clsRegisterPDFViewer
     End Function
 
     ''' <summary>
-    ''' Mirrors the key list of InstallRegKeys and AllKeysExist. DeleteKey ignores keys that are
-    ''' already missing.
+    ''' Mirrors the key list of InstallRegKeys and AllKeysExist, each key after its subkeys, because
+    ''' DeleteSubKey refuses a key that still has subkeys. DeleteKey ignores keys that are already
+    ''' missing.
     ''' </summary>
     Private Function DeleteRegKeys(ByVal strRegLocation As String) As Boolean
 
         Try
 
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey)
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Control")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\InprocServer32")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\InprocServer32")
@@ -492,32 +495,33 @@ Public Class clsRegisterPDFViewer
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\TypeLib")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\ToolboxBitmap32")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Version")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus\1")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\MiscStatus")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502}")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502}")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED4-2438-11CF-A3DB-080036F12502")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey & "\Implemented Categories\{40FC6ED5-2438-11CF-A3DB-080036F12502")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strCLSIDKey)
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CLSID")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer\CurVer")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer.3")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer.3\CLSID")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\TypeLib")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey)
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Xpdf.XpdfViewer.3")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2\FLAGS")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2\0")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2\0\win32")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2\0")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2\HELPDIR")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Interface")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey1)
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey & "\3.2")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strTypeLibKey)
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\TypeLib")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey1 & "\ProxyStubClsid")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey1 & "\ProxyStubClsid32")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey1 & "\TypeLib")
-            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey2)
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey1)
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey2 & "\ProxyStubClsid")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey2 & "\ProxyStubClsid32")
             Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey2 & "\TypeLib")
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\" & Me.strInterfaceKey2)
+            Me.DeleteKey(strRegLocation, "SOFTWARE\Classes\\Interface")
 
             Return True
 

@@ -11,8 +11,8 @@ Partial Public Class frmMain
 #Region "     private methods "
 
     ''' <summary>
-    ''' The grid group is collapsed only after OpenAnnexPDF returns. If opening fails, the exception
-    ''' is swallowed and the list stays expanded.
+    ''' The grid group is collapsed after OpenAnnexPDF returns. If opening fails, OpenAnnexPDF
+    ''' shows the error and the list is collapsed all the same.
     ''' </summary>
     Private Sub ugrdAnnexA_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ugrdAnnexA.Click
         Try
@@ -145,6 +145,7 @@ Partial Public Class frmMain
 
         Try
             frmAboutBox.ShowDialog()
+            frmAboutBox.Dispose()
             frmAboutBox = Nothing
         Catch ex As Exception
 

@@ -63,7 +63,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch e As Exception
-            'suppress error
+            MsgBox("Error in OpenAnnexPDF" & ControlChars.NewLine & e.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 End Class

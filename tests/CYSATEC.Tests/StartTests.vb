@@ -63,6 +63,12 @@ Public Class StartTests
         Using objKey As RegistryKey = Registry.LocalMachine.OpenSubKey(CLSID_KEY & "\InprocServer32")
             Assert.Equal(strOCX, objKey.GetValue(Nothing))
         End Using
+        ' A complete registration of the current user's own gives way to a new one for the machine.
+        GetType(clsRegisterPDFViewer).GetMethod("InstallRegKeys", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objRegister, New Object() {"HKCU"})
+        Registry.LocalMachine.DeleteSubKeyTree(CLSID_KEY)
+        Assert.True(objRegister.CheckOCXRegistration(sMsg))
+        Assert.Null(Registry.CurrentUser.OpenSubKey(CLSID_KEY))
+        Assert.NotNull(Registry.LocalMachine.OpenSubKey(CLSID_KEY & "\InprocServer32"))
         Assert.Equal("", sMsg)
     End Sub
 
