@@ -456,8 +456,9 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
+            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseEvents AndAlso (enableMouseBtnEvents And ButtonNumber(e)) <> 0 Then
-                RaiseEvent MouseDownEvent(Me, New IXpdfViewerEvents_MouseDownEvent(e.X, e.Y, ButtonNumber(e)))
+                RaiseEvent MouseDownEvent(Me, New IXpdfViewerEvents_MouseDownEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf Not enableMouseEvents AndAlso e.Button = MouseButtons.Left AndAlso m_iPage > 0 Then
                 ' While the program takes no mouse events, a drag selects a rectangle.
                 m_boolSelecting = True
@@ -470,8 +471,9 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             MyBase.OnMouseUp(e)
+            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseEvents AndAlso (enableMouseBtnEvents And ButtonNumber(e)) <> 0 Then
-                RaiseEvent MouseUpEvent(Me, New IXpdfViewerEvents_MouseUpEvent(e.X, e.Y, ButtonNumber(e)))
+                RaiseEvent MouseUpEvent(Me, New IXpdfViewerEvents_MouseUpEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf m_boolSelecting Then
                 m_boolSelecting = False
                 SelectTo(e.Location)
@@ -481,12 +483,27 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
             MyBase.OnMouseMove(e)
+            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseMoveEvents Then
-                RaiseEvent MouseMoveEvent(Me, New IXpdfViewerEvents_MouseMoveEvent(e.X, e.Y, ButtonNumber(e)))
+                RaiseEvent MouseMoveEvent(Me, New IXpdfViewerEvents_MouseMoveEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf m_boolSelecting Then
                 SelectTo(e.Location)
             End If
         End Sub
+
+        ' Where a point of the window lies on the page (in continuous mode, in the document), in pixels
+        ' at the zoom from the top-left corner: the mouse events report this, so that a drag that
+        ' scrolls the view by the offset from where the button went down keeps that point under it.
+        Private Function ToViewerPoint(ByVal ptPixel As Point) As Point
+            Dim iY As Integer = ptPixel.Y - PAGE_GAP + m_iScrollY
+            Dim iPage As Integer
+            If continuousMode Then
+                For iPage = 1 To m_iPage - 1
+                    iY += PageHeight(iPage) + PAGE_GAP
+                Next
+            End If
+            Return New Point(ptPixel.X - PAGE_GAP + m_iScrollX, iY)
+        End Function
 
         Private Function ToPagePoint(ByVal ptPixel As Point) As PointF
             Dim sngScale As Single = CSng(zoomPercent / 100)

@@ -237,6 +237,17 @@ Public Class ViewerTests
         Raise(axViewer, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 290, 320, 0))
         Raise(axViewer, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 280, 340, 0))
         Assert.Equal(10, ScrollX(axViewer))
+
+        ' A slow drag from the top of page 2, three moves of 10 left and 20 down each: the page goes
+        ' with the hand, 30 and 60 in all, into the end of page 1 (792 pixels high, 20 between pages).
+        axViewer.currentPage = 2
+        Raise(axViewer, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 300, 0))
+        For iCtr As Integer = 1 To 3
+            Raise(axViewer, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 300 - 10 * iCtr, 300 + 20 * iCtr, 0))
+        Next
+        Assert.Equal(1, axViewer.currentPage)
+        Assert.Equal(10 + 30, ScrollX(axViewer))
+        Assert.Equal(792 + 20 - 60, ScrollY(axViewer))
         frm.Dispose()
     End Sub
 
