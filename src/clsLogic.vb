@@ -83,7 +83,7 @@ Public Class clsLogic
 
 #End Region
 
-#Region "Book (issue: Open the book)"
+#Region "Book"
 
     ''' <summary>
     ''' Reads what is kept between starts from the registry; a value never saved keeps its default:
@@ -346,7 +346,7 @@ Public Class clsLogic
 
 #End Region
 
-#Region "Viewer tools (issue: Viewer tools)"
+#Region "Viewer tools"
 
     ''' <summary>
     ''' Sets the zoom of the current tab's viewer: a percentage, -1 to fit the page, -2 to fit its width.
@@ -511,7 +511,7 @@ Public Class clsLogic
 
 #End Region
 
-#Region "Search (issue: Full-text search)"
+#Region "Search"
 
     ''' <summary>
     ''' Searches the book for the term of the search tab as its mode and options ask, with the Search
@@ -665,7 +665,7 @@ Public Class clsLogic
     ''' <summary>
     ''' Turns highlighting on or off: the command's text and lightbulb, and the hit shown.
     ''' </summary>
-    Friend Sub HighlightingOn()
+    Friend Sub ToggleHighlighting()
         m_boolHighlightingOn = Not m_boolHighlightingOn
         ShowHighlightingState()
         ShowHighlights()

@@ -22,7 +22,7 @@ Public Class frmHighlightColour
 
     End Sub
 
-    Private Sub picBoxLightColour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub picBoxGridColour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
       Handles picBoxGridColour1.Click, picBoxGridColour2.Click, _
       picBoxGridColour7.Click, picBoxGridColour3.Click, picBoxGridColour8.Click, _
        picBoxGridColour6.Click, picBoxGridColour5.Click, picBoxGridColour4.Click

@@ -60,7 +60,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub AxXpdfViewer1_MouseDownEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseDownEvent) Handles AxXpdfViewerMain.MouseDownEvent, AxXpdfViewerAnnexA.MouseDownEvent, AxXpdfViewerAnnexB.MouseDownEvent, AxXPDFViewerAnnexC.MouseDownEvent
+    Private Sub AxXpdfViewer_MouseDownEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseDownEvent) Handles AxXpdfViewerMain.MouseDownEvent, AxXpdfViewerAnnexA.MouseDownEvent, AxXpdfViewerAnnexB.MouseDownEvent, AxXPDFViewerAnnexC.MouseDownEvent
         '*-PURPOSE: Occurs when the user presses down a mouse button. 
         '*-ASSUMPTIONS: Has to handle all of the Xpdf Viewers
         '*-PARAMETERS:  sender, e
@@ -76,7 +76,7 @@ Partial Public Class frmMain
     ''' Only the main viewer's mouse-up is wired. On the annex viewers the drag ends through
     ''' MouseMove with another button, Leave or LostFocus.
     ''' </summary>
-    Private Sub AxXpdfViewer1_MouseUpEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseUpEvent) Handles AxXpdfViewerMain.MouseUpEvent
+    Private Sub AxXpdfViewer_MouseUpEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseUpEvent) Handles AxXpdfViewerMain.MouseUpEvent
         '*-PURPOSE: Occurs when the user releases a mouse button. 
         '*-PARAMETERS:  sender, e
         If m_boolSelectRectMode = True Then Exit Sub
@@ -87,7 +87,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub AxXpdfViewer1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxXpdfViewerMain.Leave, AxXpdfViewerAnnexA.Leave, AxXpdfViewerAnnexB.Leave, AxXPDFViewerAnnexC.Leave
+    Private Sub AxXpdfViewer_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxXpdfViewerMain.Leave, AxXpdfViewerAnnexA.Leave, AxXpdfViewerAnnexB.Leave, AxXPDFViewerAnnexC.Leave
         '*-ASSUMPTIONS: Handles all the Xpdf Viewers
         '*-PARAMETERS: sender, e
         m_boolMouseDown = False
@@ -96,7 +96,7 @@ Partial Public Class frmMain
         m_dblMouseY = 0
     End Sub
 
-    Private Sub AxXpdfViewer1_MouseMoveEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseMoveEvent) Handles AxXpdfViewerMain.MouseMoveEvent, AxXpdfViewerAnnexA.MouseMoveEvent, AxXpdfViewerAnnexB.MouseMoveEvent, AxXPDFViewerAnnexC.MouseMoveEvent
+    Private Sub AxXpdfViewer_MouseMoveEvent(ByVal sender As Object, ByVal e As AxXpdfViewer.IXpdfViewerEvents_MouseMoveEvent) Handles AxXpdfViewerMain.MouseMoveEvent, AxXpdfViewerAnnexA.MouseMoveEvent, AxXpdfViewerAnnexB.MouseMoveEvent, AxXPDFViewerAnnexC.MouseMoveEvent
         '*-PURPOSE: This events is used to do panning; it is used to scroll up/down/left/right,
         '        depending on the mouse movement and the current viewer's orientation
         '*-ASSUMPTIONS: Handles all the Xpdf Viewers
@@ -169,7 +169,7 @@ Partial Public Class frmMain
         '        search text box appears in blue with words Search Single Word here... in  a
         '        faded version.
         Dim iNumOfProcesses As Integer
-        Dim iCtr As Integer
+        Dim iAnswer As Integer
         Dim axViewer As AxXpdfViewer.AxXpdfViewer
         Dim objHourPassword As CYSATEC.frmWaitLoad
         Try
@@ -233,7 +233,7 @@ Partial Public Class frmMain
                 c1cmdCopyToHD.Visible = True
                 c1cmdCopyToHD.Enabled = True
                 If m_objLogicClass.IsCopyToHDAsked = False Then
-                    iCtr = MsgBox("The e-book is currently running from the CD, which means " & _
+                    iAnswer = MsgBox("The e-book is currently running from the CD, which means " & _
                                         "that you will need to have the CD in the drive each time you want to read " & _
                                         "the book." & ControlChars.NewLine & _
                                         "You can, however, copy the e-book files to your hard disk so that you can " & _
@@ -245,7 +245,7 @@ Partial Public Class frmMain
                     ' repeated whether the user copies or declines. The toolbar command stays
                     ' available either way.
                     m_objLogicClass.IsCopyToHDAsked = True
-                    If iCtr = vbYes Then
+                    If iAnswer = vbYes Then
                         m_objLogicClass.CopyToHardDisk()
                     Else
                         MsgBox("If you want to copy the files to your hard disk at a later time, " & _
@@ -520,18 +520,18 @@ Partial Public Class frmMain
 
     Private Sub tabMain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabMain.Click
         Try
-            Dim strOwner As String
+            Dim strTabTag As String
 
-            strOwner = CType(tabMain.SelectedTab.Tag, String)
+            strTabTag = CType(tabMain.SelectedTab.Tag, String)
             ' The tab Tag identifies the annex. Its grid group is expanded and sized to the space
             ' its grid needs.
-            If strOwner = "CHECK1" Then
+            If strTabTag = "CHECK1" Then
                 ugrpAnnexAGrid.Expanded = True
                 ugrpAnnexAGrid.Height = m_objLogicClass.GetSpaceNeededForGrid(ugrdAnnexA)
-            ElseIf strOwner = "CHECK2" Then
+            ElseIf strTabTag = "CHECK2" Then
                 ugrpAnnexBGrid.Expanded = True
                 ugrpAnnexBGrid.Height = m_objLogicClass.GetSpaceNeededForGrid(ugrdAnnexB)
-            ElseIf strOwner = "CHECK3" Then
+            ElseIf strTabTag = "CHECK3" Then
                 ugrpAnnexCGrid.Expanded = True
                 ugrpAnnexCGrid.Height = m_objLogicClass.GetSpaceNeededForGrid(ugrdAnnexC)
             End If
@@ -706,14 +706,14 @@ Partial Public Class frmMain
 
     Private Sub ugrdHitDetails_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ugrdHitDetails.InitializeLayout
         'Make sure that the columns full content including the highlight area is displayed
-        Dim objTextBoxEditor As Infragistics.Win.EmbeddableEditors.RichTextEditor
+        Dim objRichTextEditor As Infragistics.Win.EmbeddableEditors.RichTextEditor
         Dim objColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn
 
         ' A rich-text editor lets the Context column show the highlighted hit, and multi-line
         ' keeps the full context visible.
-        objTextBoxEditor = New Infragistics.Win.EmbeddableEditors.RichTextEditor
+        objRichTextEditor = New Infragistics.Win.EmbeddableEditors.RichTextEditor
         objColumn = e.Layout.Bands(0).Columns("Context")
-        objColumn.Editor = objTextBoxEditor
+        objColumn.Editor = objRichTextEditor
 
         objColumn.CellMultiLine = Infragistics.Win.DefaultableBoolean.True
     End Sub

@@ -154,7 +154,7 @@ Partial Public Class frmMain
 
     Private Sub c1cmdToggleHighlight_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles c1cmdToggleHighlight.Click
         Try
-            m_objLogicClass.HighlightingOn()
+            m_objLogicClass.ToggleHighlighting()
         Catch ex As Exception
         End Try
     End Sub
