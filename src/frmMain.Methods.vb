@@ -91,7 +91,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             'here to resolve the error of not being able to handle bookmark to 
             'anchor name that contain spaces
-            MsgBox("Sorry, cannot go to this bookmark due to" & vbCrLf & ex.Message, 64, "Bookmark Error")
+            MsgBox("Sorry, cannot go to this bookmark due to" & vbCrLf & ex.Message, MsgBoxStyle.Information, "Bookmark Error")
         End Try
 
     End Sub
@@ -482,7 +482,7 @@ Partial Public Class frmMain
                     Else
                         ' The adjustment is subtracted again so the message echoes the number the
                         ' user typed, not the viewer page.
-                        MsgBox("There is no page numbered '" & CInt(iPageNumEntered - iPageAdjustment) & "' in this document", 64, "No Such Page")
+                        MsgBox("There is no page numbered '" & (iPageNumEntered - iPageAdjustment) & "' in this document", MsgBoxStyle.Information, "No Such Page")
                         UpdatePageNumber(objCurrentViewer)
                     End If
                 Else
@@ -494,7 +494,7 @@ Partial Public Class frmMain
                         objCurrentViewer.currentPage = iPageNumEntered
                         UpdatePageNumber(objCurrentViewer)
                     Else
-                        MsgBox("There is no page numbered '" & iPageNumEntered & "' in this document", 64, "No Such Page")
+                        MsgBox("There is no page numbered '" & iPageNumEntered & "' in this document", MsgBoxStyle.Information, "No Such Page")
                         UpdatePageNumber(objCurrentViewer)
                     End If
                 End If
@@ -506,7 +506,7 @@ Partial Public Class frmMain
                 ' Only the leading run of I, V and X characters is kept. The scan stops at the
                 ' first other character, so "iv 3" is read as "iv".
                 For iCount = 0 To strUserInput.Length - 1
-                    Select Case CStr(strUserInput.Substring(iCount, 1)).ToUpper
+                    Select Case strUserInput.Substring(iCount, 1).ToUpper
                         Case "I", "V", "X"
                             strRomanNums = strRomanNums & strUserInput.Substring(iCount, 1)
                         Case Else
@@ -522,7 +522,7 @@ Partial Public Class frmMain
                     objCurrentViewer.currentPage = iPageNumEntered
                     UpdatePageNumber(objCurrentViewer)
                 Else
-                    MsgBox("There is no page numbered '" & strRomanNums & "' in this document", 64, "No Such Page")
+                    MsgBox("There is no page numbered '" & strRomanNums & "' in this document", MsgBoxStyle.Information, "No Such Page")
                     UpdatePageNumber(objCurrentViewer)
                 End If
             Else

@@ -9,10 +9,7 @@ Module modMain
     Public g_intTOCWidth As Integer
 
     Public Sub Main()
-        Dim objMainForm As frmMain
-
-        objMainForm = StartProgram()
-        Application.Run(objMainForm)
+        Application.Run(StartProgram())
     End Sub
 
     ''' <summary>

@@ -247,7 +247,7 @@ Public Class ViewerTests
         Next
         Assert.Equal(1, axViewer.currentPage)
         Assert.Equal(10 + 30, ScrollX(axViewer))
-        Assert.Equal(792 + 20 - 60, ScrollY(axViewer))
+        Assert.Equal(792 + PAGE_GAP - 60, ScrollY(axViewer))
         frm.Dispose()
     End Sub
 
