@@ -90,7 +90,7 @@ Public Class clsRegisterPDFViewer
             'Pass true because we need write access regardless if we ungest when called
             regkBCR = Registry.CurrentUser.OpenSubKey(strKey, boolWriteAccess)
 
-            'Possible for user to have write access to HKLM but don't exist! So create test sub key and delete it
+            'Possible for user to have write access to HKCU but don't exist! So create test sub key and delete it
             If (regkBCR Is Nothing) And boolWriteAccess Then
                 'Attempt to create a key under HKCU.
                 regkBCR = Registry.CurrentUser.CreateSubKey(strKey & "X")

@@ -266,7 +266,7 @@ Partial Public Class frmMain
             Try
                 rtfSearchHelp.LoadFile(gPath & "\Search.rtf")
             Catch ex As Exception
-                'no need to generate an explicit error if the help file in not present, we just don't load the RichTextEditor control with the contents of the file.
+                'no need to generate an explicit error if the help file in not present, we just don't load the RichTextBox control with the contents of the file.
             End Try
 
             ' All four viewers need mouse and mouse-move events turned on, or the panning and
@@ -435,7 +435,7 @@ Partial Public Class frmMain
     Private Sub cmdDoSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDoSearch.Click
         Try
             ' Static locals keep their values between clicks. The first click always goes through,
-            ' because dtLastSearch starts at the time of that first call.
+            ' because boolFirstSearch starts True.
             Static dtLastSearch As Date = Now
             Static boolFirstSearch As Boolean = True
             ' DateDiff counts whole-second boundaries, so clicks at 10:00:00.9 and 10:00:01.1

@@ -276,8 +276,8 @@ Partial Public Class frmMain
             m_objLogicClass.ClearSelectedRect()
             c1CmdSelectArea.Image = Me.imlSelectMode.Images(0)
         Else
-            ' The viewer's own mouse handling is turned off so drags reach the form's rectangle
-            ' selection.
+            ' The viewer's mouse events to the form are turned off, so drags reach the viewer's own
+            ' rectangle selection instead of the form's panning.
             m_boolSelectRectMode = True
             objViewer.enableMouseEvents = False
             objViewer.enableMouseMoveEvents = False

@@ -19,7 +19,7 @@ Namespace Infragistics.Win.Misc
     ''' <summary>
     ''' A box whose header line shows Text and a +/- sign; a click on the header expands or
     ''' collapses it. Collapsed, it is only as high as its header and its content is hidden;
-    ''' expanded, it takes ExpandedSize's height (the last height it was given while expanded).
+    ''' expanded, it takes ExpandedSize's height (the last height it was given).
     ''' </summary>
     Public Class UltraExpandableGroupBox
         Inherits Control

@@ -78,7 +78,7 @@ Public Class ViewerTests
         frm.c1cmdLinkZoomOut.PerformClick()
         Assert.Equal(25, axViewer.zoom)
 
-        ' The fit modes follow the window: a page 612 points wide fills 592 pixels at 100 %.
+        ' The fit modes follow the window: a page 612 points wide fills 612 pixels at 100 %.
         axViewer.Dock = DockStyle.None
         axViewer.Size = New Size(612 + 2 * PAGE_GAP, 300)
         frm.c1cmdLinkZoomFitWidth.PerformClick()
