@@ -456,8 +456,8 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
-            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseEvents AndAlso (enableMouseBtnEvents And ButtonNumber(e)) <> 0 Then
+                Dim ptViewer As Point = ToViewerPoint(e.Location)
                 RaiseEvent MouseDownEvent(Me, New IXpdfViewerEvents_MouseDownEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf Not enableMouseEvents AndAlso e.Button = MouseButtons.Left AndAlso m_iPage > 0 Then
                 ' While the program takes no mouse events, a drag selects a rectangle.
@@ -471,8 +471,8 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             MyBase.OnMouseUp(e)
-            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseEvents AndAlso (enableMouseBtnEvents And ButtonNumber(e)) <> 0 Then
+                Dim ptViewer As Point = ToViewerPoint(e.Location)
                 RaiseEvent MouseUpEvent(Me, New IXpdfViewerEvents_MouseUpEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf m_boolSelecting Then
                 m_boolSelecting = False
@@ -483,8 +483,8 @@ Namespace AxXpdfViewer
 
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
             MyBase.OnMouseMove(e)
-            Dim ptViewer As Point = ToViewerPoint(e.Location)
             If enableMouseMoveEvents Then
+                Dim ptViewer As Point = ToViewerPoint(e.Location)
                 RaiseEvent MouseMoveEvent(Me, New IXpdfViewerEvents_MouseMoveEvent(ptViewer.X, ptViewer.Y, ButtonNumber(e)))
             ElseIf m_boolSelecting Then
                 SelectTo(e.Location)
